@@ -473,8 +473,8 @@ Public Class Main
         ActiveVertex.Choose(False)
         ActiveVertex = NewActive
         ActiveVertex.Choose(True)
-        'Select in list too
-        If VTexListe.Items.IndexOf("Vertex: " & ActiveVertex.Nr) <> -1 Then VTexListe.SelectedItem = VTexListe.Items(VTexListe.Items.IndexOf("Vertex: " & ActiveVertex.Nr))
+        'Select in list too: its entry follows those of the live vertices in the slots before it
+        VTexListe.SelectedIndex = VertexList.Take(ActiveVertex.Nr).Count(Function(V) V IsNot Nothing)
     End Sub
     Private Sub Neu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Neu.Click
         ' VNr also counts deleted vertices. The hint appears only when VNr is exactly 26. New
@@ -491,8 +491,7 @@ Public Class Main
         Dim NewVertex As New Vertex
         'Add Vertex to Vertex List
         VertexList(VNr) = NewVertex
-        ' Name is also the text of the list entry. ChooseVertex looks the entry up by "Vertex: " &
-        ' Nr.
+        ' Name is also the text of the list entry.
         VertexList(VNr).Name = "Vertex: " & VNr
         'Activate as Active Vertex
         If ActiveVertex Is Nothing Then ActiveVertex = NewVertex

@@ -59,6 +59,18 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub PressingARenamedVertexPicksItsOwnListEntry()
+        Dim E As Eigenschaften = OpenEigenschaften(0)
+        E.VertexName.Text = "Kopf"
+        E.OK.PerformClick()
+        M.Neu.PerformClick()
+        Dim Kopf As Vertex = Vertices(M)(0)
+        Raise(Kopf, "OnMouseDown", Mouse())
+        Raise(Kopf, "OnMouseUp", Mouse())
+        Assert.Equal("Kopf", M.VTexListe.SelectedItem)
+    End Sub
+
+    <Fact>
     Public Sub DeletingAMiddleVertexKeepsListMarkersAndOutputInStep()
         For I As Integer = 1 To 3
             M.Neu.PerformClick()

@@ -515,7 +515,7 @@ Public Class Main
     Private Sub Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Delete.Click
         Dim index As Integer
         If VTexListe.SelectedItem Is Nothing Then Exit Sub
-        index = VTexListe.Items.IndexOf(VTexListe.SelectedItem)
+        index = VTexListe.SelectedIndex
         Dim GetI As Integer = 0
         ' VTexListe and VertexList keep live vertices in the same order, because both are appended
         ' together and Delete removes from both. GetIndex relies on that.
@@ -531,7 +531,7 @@ Public Class Main
     Private Sub VTexListe_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VTexListe.SelectedIndexChanged
         If VTexListe.SelectedItem Is Nothing Then Exit Sub
         Dim index As Integer
-        index = VTexListe.Items.IndexOf(VTexListe.SelectedItem)
+        index = VTexListe.SelectedIndex
         Dim GetI As Integer = 0
         GetIndex(GetI, index)
         ChooseVertex(VertexList(GetI))

@@ -71,6 +71,19 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub PickingAndDeletingReachTheEntryPickedAmongEqualNames()
+        M.Neu.PerformClick()
+        Dim E As Eigenschaften = OpenEigenschaften(0)
+        E.VertexName.Text = "Vertex: 0"
+        E.OK.PerformClick()
+        M.VTexListe.SelectedIndex = 0
+        M.VTexListe.SelectedIndex = 1
+        Assert.Equal(1, M.ActiveVertex.Nr)
+        M.Delete.PerformClick()
+        Assert.Equal({0}, Vertices(M).Select(Function(V) V.Nr))
+    End Sub
+
+    <Fact>
     Public Sub DeletingAMiddleVertexKeepsListMarkersAndOutputInStep()
         For I As Integer = 1 To 3
             M.Neu.PerformClick()

@@ -312,8 +312,9 @@ Public Class Main
         'Minus das Loch zwischen Maussymbol und den Ort an dem der Pic angefasst wurde
         Point12 -= DragPoint
         'Pic darf nicht aus dem Bild fahren
-        If Point12.X < (Zoom.Value - SolidMaskAusschnitt.GetValue2.Width * Zoom.Value) Then Point12.X = Zoom.Value - SolidMaskAusschnitt.GetValue2.Width * Zoom.Value
-        If Point12.y < (Zoom.Value - SolidMaskAusschnitt.GetValue2.Height * Zoom.Value) Then Point12.y = Zoom.Value - SolidMaskAusschnitt.GetValue2.Height * Zoom.Value
+        Dim Teil As Bildausschnitt = If(Modus.Text = "TopFace", TopFaceAusschnitt, SolidMaskAusschnitt)
+        If Point12.X < (Zoom.Value - Teil.GetValue2.Width * Zoom.Value) Then Point12.X = Zoom.Value - Teil.GetValue2.Width * Zoom.Value
+        If Point12.y < (Zoom.Value - Teil.GetValue2.Height * Zoom.Value) Then Point12.y = Zoom.Value - Teil.GetValue2.Height * Zoom.Value
         If Point12.X > (PicContainer.Width - Zoom.Value) Then Point12.X = PicContainer.Width - Zoom.Value
         If Point12.y > (PicContainer.Height - Zoom.Value) Then Point12.y = PicContainer.Height - Zoom.Value
         'Convert into picture koord

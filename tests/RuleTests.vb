@@ -99,6 +99,16 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub TopFaceKeepsItsOwnPartAtLeastOnePixelInTheImage()
+        M.Location = New Point(400, 400)
+        M.Modus.Text = "TopFace Auswählen"
+        Drag(M, M.Skalierer, Point.Empty, New Point(32, 15))
+        M.Modus.Text = "TopFace"
+        Drag(M, M.SecondPic, Point.Empty, New Point(-200, -200))
+        Assert.Equal("TopFace=0,0,32,15,-31,-14" & vbCrLf, M.Ausgabe.Text)
+    End Sub
+
+    <Fact>
     Public Sub RegionEntriesCountFromTheOffsetInOutputAndDefcore()
         Drag(M, M.Offset1, Point.Empty, New Point(20, 10))
         For Each Mode As String In {"Entrance", "Collection"}

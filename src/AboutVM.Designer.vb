@@ -55,7 +55,7 @@ Partial Class AboutVM
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(204, 97)
+        Me.ClientSize = New System.Drawing.Size(204, 109)
         Me.ControlBox = False
         Me.Controls.Add(Me.OK)
         Me.Controls.Add(Me.Version)

@@ -492,12 +492,17 @@ Public Class Main
         Dim NewVertex As New Vertex
         'Add Vertex to Vertex List
         VertexList(VNr) = NewVertex
-        ' Name is also the text of the list entry.
-        VertexList(VNr).Name = "Vertex: " & VNr
+        ' Name is also the text of the list entry. Laden puts the vertices into consecutive slots,
+        ' so a loaded name may already carry VNr; the next number no entry carries is taken.
+        Dim NameNr As Integer = VNr
+        While VTexListe.Items.Contains("Vertex: " & NameNr)
+            NameNr += 1
+        End While
+        VertexList(VNr).Name = "Vertex: " & NameNr
         'Activate as Active Vertex
         If ActiveVertex Is Nothing Then ActiveVertex = NewVertex
         'Lets positions atleast overlap
-        VTexListe.Items.Add("Vertex: " & VNr)
+        VTexListe.Items.Add("Vertex: " & NameNr)
         NewVertex.Nr = VNr
         NewVertex.Friction = 20
         MainPic.Controls.Add(VertexList(VNr))

@@ -228,6 +228,15 @@ Public Class MainTests
         Assert.Equal(Before, DefcoreText(Loaded))
         Assert.Contains("TopFace=0,0,20,10,0,0", Before)
         Assert.Contains("VertexCNAT=0,4", Before)
+        ' Speichern after Löschen closes up the slots on Laden, and Neuer Vertex takes a free name.
+        Loaded.VTexListe.SelectedIndex = 0
+        Loaded.Delete.PerformClick()
+        Loaded.Neu.PerformClick()
+        Loaded.Save.PerformClick()
+        Dim Again As Main = NewMain()
+        Answer(Path, "Open", AddressOf Again.LoadData.PerformClick)
+        Again.Neu.PerformClick()
+        Assert.Equal({"Kopf", "Vertex: 2", "Vertex: 3"}, Again.VTexListe.Items.Cast(Of String))
     End Sub
 
     <Fact>

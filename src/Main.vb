@@ -57,9 +57,12 @@ Public Class Main
         Try
             If OPD.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 BildLocation = OPD.FileName
-                ' Image.FromFile keeps the file open for as long as the image exists.
+                ' Image.FromFile keeps the file open for as long as the image exists, so the
+                ' previous image is disposed once the new one is shown.
+                Dim AltesBild As Image = Bild
                 Bild = Image.FromFile(OPD.FileName)
                 LoadImage()
+                If AltesBild IsNot Nothing Then AltesBild.Dispose()
             End If
         Catch Ex As Exception
             MsgBox("Bild Laden Fehler: " & Ex.Message)
@@ -902,11 +905,12 @@ Public Class Main
         If REGPATH <> "NOTHING" Then OPD.InitialDirectory = REGPATH
 
         Dim FileName As String
+        Dim SR As IO.StreamReader = Nothing
         Try
             If OPD.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 FileName = OPD.FileName
                 ' True lets the reader detect the encoding from a byte order mark.
-                Dim SR As New IO.StreamReader(FileName, True)
+                SR = New IO.StreamReader(FileName, True)
                 'Picture
                 BildLocation = SR.ReadLine
                 ' LoadImage has to run before the rest of the file is read, because it resets
@@ -915,8 +919,10 @@ Public Class Main
                 ' skipped, so the previous regions and vertices stay and the loaded vertices are
                 ' appended after them.
                 Try
+                    Dim AltesBild As Image = Bild
                     Bild = Image.FromFile(BildLocation)
                     LoadImage()
+                    If AltesBild IsNot Nothing Then AltesBild.Dispose()
                 Catch Ex As Exception
                     MsgBox("Bild Laden Fehler: " & Ex.Message)
                 End Try
@@ -998,6 +1004,9 @@ Public Class Main
             End If
         Catch Ex As Exception
             MsgBox("Projekt Laden Fehler: " & Ex.Message)
+        Finally
+            ' A file that fails to read is closed as well.
+            If SR IsNot Nothing Then SR.Close()
         End Try
     End Sub
 

@@ -57,12 +57,9 @@ Public Class Main
         Try
             If OPD.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 BildLocation = OPD.FileName
-                ' Image.FromFile keeps the file open for as long as the image exists, so the
-                ' previous image is disposed once the new one is shown.
-                Dim AltesBild As Image = Bild
+                ' Image.FromFile keeps the file open for as long as the image exists.
                 Bild = Image.FromFile(OPD.FileName)
                 LoadImage()
-                If AltesBild IsNot Nothing Then AltesBild.Dispose()
             End If
         Catch Ex As Exception
             MsgBox("Bild Laden Fehler: " & Ex.Message)
@@ -86,7 +83,8 @@ Public Class Main
         Ausgabe.Text = ""
         'Reset zoom
         Zoom.Value = 1
-        'Set the picture
+        'Set the picture. The previous one is disposed, so its file is no longer kept open.
+        If MainPic.BackgroundImage IsNot Nothing Then MainPic.BackgroundImage.Dispose()
         MainPic.BackgroundImage = Bild
         Dim P_Bild_Size As Size = Bild.Size
         MainPic.Size = P_Bild_Size
@@ -919,10 +917,8 @@ Public Class Main
                 ' skipped, so the previous regions and vertices stay and the loaded vertices are
                 ' appended after them.
                 Try
-                    Dim AltesBild As Image = Bild
                     Bild = Image.FromFile(BildLocation)
                     LoadImage()
-                    If AltesBild IsNot Nothing Then AltesBild.Dispose()
                 Catch Ex As Exception
                     MsgBox("Bild Laden Fehler: " & Ex.Message)
                 End Try
@@ -1000,12 +996,11 @@ Public Class Main
                 ' Zoom_Scroll runs after all values are read, so the scaler, offset and vertices
                 ' move to the loaded positions.
                 Zoom_Scroll()
-                SR.Close()
             End If
         Catch Ex As Exception
             MsgBox("Projekt Laden Fehler: " & Ex.Message)
         Finally
-            ' A file that fails to read is closed as well.
+            ' The project file is closed, also when it fails to read.
             If SR IsNot Nothing Then SR.Close()
         End Try
     End Sub

@@ -278,58 +278,58 @@ Public Class Main
         End If
     End Sub
     Sub Move_Pic()
-        Dim Point12 As New Point
+        Dim New_P_Point As New Point
         'Den Ort an dem die Pointers anfangen erfassen
-        Point12 = Cursor.Position 'Reads the Cursor Positon 
-        Point12.X -= (Left + 4)
-        Point12.Y -= ((Top + Hauptmenu.Size.Height) - 4)
-        Point12 -= ScrollPanel.Location
+        New_P_Point = Cursor.Position 'Reads the Cursor Positon 
+        New_P_Point.X -= (Left + 4)
+        New_P_Point.Y -= ((Top + Hauptmenu.Size.Height) - 4)
+        New_P_Point -= ScrollPanel.Location
         'Minus das Loch zwischen Maussymbol und den Ort an dem der Pic angefasst wurde
-        Point12 -= DragPoint
+        New_P_Point -= DragPoint
         'Pic darf nicht aus dem Bild fahren
-        If Point12.X < (Zoom.Value - MainPic.Width) Then Point12.X = Zoom.Value - MainPic.Width
-        If Point12.y < (Zoom.Value - MainPic.Height) Then Point12.y = Zoom.Value - MainPic.Height
-        If Point12.X > (PicContainer.Width - Zoom.Value) Then Point12.X = PicContainer.Width - Zoom.Value
-        If Point12.y > (PicContainer.Height - Zoom.Value) Then Point12.y = PicContainer.Height - Zoom.Value
+        If New_P_Point.X < (Zoom.Value - MainPic.Width) Then New_P_Point.X = Zoom.Value - MainPic.Width
+        If New_P_Point.Y < (Zoom.Value - MainPic.Height) Then New_P_Point.Y = Zoom.Value - MainPic.Height
+        If New_P_Point.X > (PicContainer.Width - Zoom.Value) Then New_P_Point.X = PicContainer.Width - Zoom.Value
+        If New_P_Point.Y > (PicContainer.Height - Zoom.Value) Then New_P_Point.Y = PicContainer.Height - Zoom.Value
         If Modus.Text = "Picture" Then
-            TitlePic.SetPosition(Point12, Zoom.Value)
+            TitlePic.SetPosition(New_P_Point, Zoom.Value)
         ElseIf Modus.Text = "SolidMask Auswählen" Then
-            SolidMaskAusschnitt.SetPosition(Point12, Zoom.Value)
+            SolidMaskAusschnitt.SetPosition(New_P_Point, Zoom.Value)
         ElseIf Modus.Text = "Entrance" Then
-            Entrance.SetPosition(Point12, Zoom.Value)
+            Entrance.SetPosition(New_P_Point, Zoom.Value)
         ElseIf Modus.Text = "Collection" Then
-            Collection.SetPosition(Point12, Zoom.Value)
+            Collection.SetPosition(New_P_Point, Zoom.Value)
         ElseIf Modus.Text = "TopFace Auswählen" Then
-            TopFaceAusschnitt.SetPosition(Point12, Zoom.Value)
+            TopFaceAusschnitt.SetPosition(New_P_Point, Zoom.Value)
         End If
     End Sub
     Sub Move_SecPic()
-        Dim Point12 As New Point
+        Dim New_P_Point As New Point
         'Den Ort an dem die Pointers anfangen erfassen
-        Point12 = Cursor.Position 'Reads the Cursor Positon 
-        Point12.X -= (Left + 4)
-        Point12.y -= ((Top + Hauptmenu.Size.Height) - 4)
-        Point12 -= ScrollPanel.Location
+        New_P_Point = Cursor.Position 'Reads the Cursor Positon 
+        New_P_Point.X -= (Left + 4)
+        New_P_Point.Y -= ((Top + Hauptmenu.Size.Height) - 4)
+        New_P_Point -= ScrollPanel.Location
         'Minus das Loch zwischen Maussymbol und den Ort an dem der Pic angefasst wurde
-        Point12 -= DragPoint
+        New_P_Point -= DragPoint
         'Pic darf nicht aus dem Bild fahren
         Dim Teil As Bildausschnitt = If(Modus.Text = "TopFace", TopFaceAusschnitt, SolidMaskAusschnitt)
-        If Point12.X < (Zoom.Value - Teil.GetValue2.Width * Zoom.Value) Then Point12.X = Zoom.Value - Teil.GetValue2.Width * Zoom.Value
-        If Point12.y < (Zoom.Value - Teil.GetValue2.Height * Zoom.Value) Then Point12.y = Zoom.Value - Teil.GetValue2.Height * Zoom.Value
-        If Point12.X > (PicContainer.Width - Zoom.Value) Then Point12.X = PicContainer.Width - Zoom.Value
-        If Point12.y > (PicContainer.Height - Zoom.Value) Then Point12.y = PicContainer.Height - Zoom.Value
+        If New_P_Point.X < (Zoom.Value - Teil.GetValue2.Width * Zoom.Value) Then New_P_Point.X = Zoom.Value - Teil.GetValue2.Width * Zoom.Value
+        If New_P_Point.Y < (Zoom.Value - Teil.GetValue2.Height * Zoom.Value) Then New_P_Point.Y = Zoom.Value - Teil.GetValue2.Height * Zoom.Value
+        If New_P_Point.X > (PicContainer.Width - Zoom.Value) Then New_P_Point.X = PicContainer.Width - Zoom.Value
+        If New_P_Point.Y > (PicContainer.Height - Zoom.Value) Then New_P_Point.Y = PicContainer.Height - Zoom.Value
         'Convert into picture koord
-        Point12.X /= Zoom.Value
-        Point12.y /= Zoom.Value
+        New_P_Point.X /= Zoom.Value
+        New_P_Point.Y /= Zoom.Value
         If Modus.Text = "SolidMask" Then
-            SolidMask = Point12
+            SolidMask = New_P_Point
         ElseIf Modus.Text = "TopFace" Then
-            TopFace = Point12
+            TopFace = New_P_Point
         End If
         'Convert into pixel again
-        Point12.X *= Zoom.Value
-        Point12.y *= Zoom.Value
-        SecondPicContainer.Location = Point12
+        New_P_Point.X *= Zoom.Value
+        New_P_Point.Y *= Zoom.Value
+        SecondPicContainer.Location = New_P_Point
     End Sub
     Sub ShowKoord(ByVal P As Point)
         PosInfo.Text = "X:" & P.X & " Y:" & P.y

@@ -738,7 +738,7 @@ Public Class Main
         End If
     End Sub
 
-    Private Sub MainPic_MouseDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MainPic.MouseDown
+    Private Sub MainPic_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MainPic.MouseDown
         ' The picture can only be dragged in the modes that move a region over the image. The
         ' SolidMask and TopFace modes drag SecondPic instead.
         If Modus.Text = "Picture" Or _
@@ -1010,7 +1010,7 @@ Public Class Main
     ''' entries only when their Showen flag is set.
     ''' </summary>
     Private Sub LoadDef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadDef.Click
-        Dim WAX As New Defcore
+        Dim NewDefcore As New Defcore
         Dim StrText As String = "[Defcore]" & vbCrLf
         StrText = StrText & "Height=" & Skalierer.GetValue.Y & vbCrLf
         StrText = StrText & "Width=" & Skalierer.GetValue.X & vbCrLf
@@ -1085,16 +1085,16 @@ Public Class Main
             End If
             I += 1
         End While
-        WAX.Ausgabe.Text = StrText
-        WAX.Show()
-        WAX.Activate()
+        NewDefcore.Ausgabe.Text = StrText
+        NewDefcore.Show()
+        NewDefcore.Activate()
         Me.Enabled = False
     End Sub
 
     Private Sub HilfeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HilfeToolStripMenuItem.Click
-        Dim WAX As New VertexManagerv.AboutVM
-        WAX.Show()
-        WAX.Activate()
+        Dim NewAboutVM As New VertexManagerv.AboutVM
+        NewAboutVM.Show()
+        NewAboutVM.Activate()
         Me.Enabled = False
     End Sub
 End Class

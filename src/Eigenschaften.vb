@@ -106,40 +106,40 @@ Public Class Eigenschaften
             Ausgabe.Text = GetMask()
         Else
             Dim sout As String = ""
-            ' force marks that a name is already written, so "|" goes only between names. With no
+            ' vor marks that a name is already written, so "|" goes only between names. With no
             ' box checked the text stays empty.
-            Dim force As Boolean = False
+            Dim vor As Boolean = False
             If CNAT_Left.Checked Then
                 sout = sout & "CNAT_Left"
-                force = True
+                vor = True
             End If
             If CNAT_Right.Checked Then
-                If force = True Then sout = sout & "|"
+                If vor = True Then sout = sout & "|"
                 sout = sout & "CNAT_Right"
-                force = True
+                vor = True
             End If
             If CNAT_Top.Checked Then
-                If force = True Then sout = sout & "|"
+                If vor = True Then sout = sout & "|"
                 sout = sout & "CNAT_Top"
-                force = True
+                vor = True
             End If
             If CNAT_Bottom.Checked Then
-                If force = True Then sout = sout & "|"
+                If vor = True Then sout = sout & "|"
                 sout = sout & "CNAT_Bottom"
-                force = True
+                vor = True
             End If
             If CNAT_Center.Checked Then
-                If force = True Then sout = sout & "|"
+                If vor = True Then sout = sout & "|"
                 sout = sout & "CNAT_Center"
-                force = True
+                vor = True
             End If
             If CNAT_MultiAttach.Checked Then
-                If force = True Then sout = sout & "|"
+                If vor = True Then sout = sout & "|"
                 sout = sout & "CNAT_MultiAttach"
-                force = True
+                vor = True
             End If
             If CNAT_NoCollision.Checked Then
-                If force = True Then sout = sout & "|"
+                If vor = True Then sout = sout & "|"
                 sout = sout & "CNAT_NoCollision"
             End If
             Ausgabe.Text = sout

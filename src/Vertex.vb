@@ -43,8 +43,8 @@ Public Class Vertex
     Private Sub Vertex_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         Main.Drag(Main.DragTimer)
     End Sub
-    Public Sub Choose(ByVal fTrue As Boolean)
-        If fTrue Then
+    Public Sub Choose(ByVal Chosen As Boolean)
+        If Chosen Then
             Me.BackgroundImage = My.Resources.VertexChoosen
         Else
             Me.BackgroundImage = My.Resources.Vertex

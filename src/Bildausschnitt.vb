@@ -20,7 +20,7 @@ Class Bildausschnitt
         SetPos(P, zoom)
         Main.MainPic.Location = GetPos(zoom)
     End Sub
-    Public Function GetValue1() As Point
+    Public Function GetValue() As Point
         Return OrgPos
     End Function
     Public Sub SetSize(ByVal P As Size, ByVal Zoom As Integer)
@@ -40,7 +40,7 @@ Class Bildausschnitt
         P.Height = P.Height - Main.Skalierer.Size.Height / 2
         Return P
     End Function
-    Public Function GetValue2() As Size
+    Public Function GetSizeValue() As Size
         Return OrgSize
     End Function
 End Class

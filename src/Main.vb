@@ -212,48 +212,48 @@ Public Class Main
                 ' the region's corner.
                 Skalierer.Location = TitlePic.GetSize(Zoom.Value)
                 Dim P_Pixel_Size As New Size
-                ' GetValue2 is in image pixels, so multiplying by the zoom gives the screen size.
+                ' GetSizeValue is in image pixels, so multiplying by the zoom gives the screen size.
                 ' Example: width 12 at zoom 3 gives 36.
-                P_Pixel_Size.Width = TitlePic.GetValue2.Width * Zoom.Value
-                P_Pixel_Size.Height = TitlePic.GetValue2.Height * Zoom.Value
+                P_Pixel_Size.Width = TitlePic.GetSizeValue.Width * Zoom.Value
+                P_Pixel_Size.Height = TitlePic.GetSizeValue.Height * Zoom.Value
                 PicContainer.Size = P_Pixel_Size
-                ShowKoord(TitlePic.GetValue2)
+                ShowKoord(TitlePic.GetSizeValue)
                 Exit Sub
             ElseIf Modus.Text = "SolidMask Auswählen" Then
                 SolidMaskAusschnitt.SetSize(New_P_Point, Zoom.Value)
                 Skalierer.Location = SolidMaskAusschnitt.GetSize(Zoom.Value)
                 Dim P_Pixel_Size As New Size
-                P_Pixel_Size.Width = SolidMaskAusschnitt.GetValue2.Width * Zoom.Value
-                P_Pixel_Size.Height = SolidMaskAusschnitt.GetValue2.Height * Zoom.Value
+                P_Pixel_Size.Width = SolidMaskAusschnitt.GetSizeValue.Width * Zoom.Value
+                P_Pixel_Size.Height = SolidMaskAusschnitt.GetSizeValue.Height * Zoom.Value
                 PicContainer.Size = P_Pixel_Size
-                ShowKoord(SolidMaskAusschnitt.GetValue2)
+                ShowKoord(SolidMaskAusschnitt.GetSizeValue)
                 Exit Sub
             ElseIf Modus.Text = "Entrance" Then
                 Entrance.SetSize(New_P_Point, Zoom.Value)
                 Skalierer.Location = Entrance.GetSize(Zoom.Value)
                 Dim P_Pixel_Size As New Size
-                P_Pixel_Size.Width = Entrance.GetValue2.Width * Zoom.Value
-                P_Pixel_Size.Height = Entrance.GetValue2.Height * Zoom.Value
+                P_Pixel_Size.Width = Entrance.GetSizeValue.Width * Zoom.Value
+                P_Pixel_Size.Height = Entrance.GetSizeValue.Height * Zoom.Value
                 PicContainer.Size = P_Pixel_Size
-                ShowKoord(Entrance.GetValue2)
+                ShowKoord(Entrance.GetSizeValue)
                 Exit Sub
             ElseIf Modus.Text = "Collection" Then
                 Collection.SetSize(New_P_Point, Zoom.Value)
                 Skalierer.Location = Collection.GetSize(Zoom.Value)
                 Dim P_Pixel_Size As New Size
-                P_Pixel_Size.Width = Collection.GetValue2.Width * Zoom.Value
-                P_Pixel_Size.Height = Collection.GetValue2.Height * Zoom.Value
+                P_Pixel_Size.Width = Collection.GetSizeValue.Width * Zoom.Value
+                P_Pixel_Size.Height = Collection.GetSizeValue.Height * Zoom.Value
                 PicContainer.Size = P_Pixel_Size
-                ShowKoord(Collection.GetValue2)
+                ShowKoord(Collection.GetSizeValue)
                 Exit Sub
             ElseIf Modus.Text = "TopFace Auswählen" Then
                 TopFaceAusschnitt.SetSize(New_P_Point, Zoom.Value)
                 Skalierer.Location = TopFaceAusschnitt.GetSize(Zoom.Value)
                 Dim P_Pixel_Size As New Size
-                P_Pixel_Size.Width = TopFaceAusschnitt.GetValue2.Width * Zoom.Value
-                P_Pixel_Size.Height = TopFaceAusschnitt.GetValue2.Height * Zoom.Value
+                P_Pixel_Size.Width = TopFaceAusschnitt.GetSizeValue.Width * Zoom.Value
+                P_Pixel_Size.Height = TopFaceAusschnitt.GetSizeValue.Height * Zoom.Value
                 PicContainer.Size = P_Pixel_Size
-                ShowKoord(TopFaceAusschnitt.GetValue2)
+                ShowKoord(TopFaceAusschnitt.GetSizeValue)
                 Exit Sub
             End If
             Dim P_Pixel_Size2 As New Size
@@ -314,8 +314,8 @@ Public Class Main
         New_P_Point -= DragPoint
         'Pic darf nicht aus dem Bild fahren
         Dim Teil As Bildausschnitt = If(Modus.Text = "TopFace", TopFaceAusschnitt, SolidMaskAusschnitt)
-        If New_P_Point.X < (Zoom.Value - Teil.GetValue2.Width * Zoom.Value) Then New_P_Point.X = Zoom.Value - Teil.GetValue2.Width * Zoom.Value
-        If New_P_Point.Y < (Zoom.Value - Teil.GetValue2.Height * Zoom.Value) Then New_P_Point.Y = Zoom.Value - Teil.GetValue2.Height * Zoom.Value
+        If New_P_Point.X < (Zoom.Value - Teil.GetSizeValue.Width * Zoom.Value) Then New_P_Point.X = Zoom.Value - Teil.GetSizeValue.Width * Zoom.Value
+        If New_P_Point.Y < (Zoom.Value - Teil.GetSizeValue.Height * Zoom.Value) Then New_P_Point.Y = Zoom.Value - Teil.GetSizeValue.Height * Zoom.Value
         If New_P_Point.X > (PicContainer.Width - Zoom.Value) Then New_P_Point.X = PicContainer.Width - Zoom.Value
         If New_P_Point.Y > (PicContainer.Height - Zoom.Value) Then New_P_Point.Y = PicContainer.Height - Zoom.Value
         'Convert into picture koord
@@ -368,14 +368,14 @@ Public Class Main
             Next
         ElseIf Modus.Text = "Picture" Then
             Skalierer.Location = TitlePic.GetSize(Zoom.Value)
-            Dim P_Pixel_Size2 As Size = TitlePic.GetValue2
+            Dim P_Pixel_Size2 As Size = TitlePic.GetSizeValue
             P_Pixel_Size2.Width *= Zoom.Value
             P_Pixel_Size2.Height *= Zoom.Value
             PicContainer.Size = P_Pixel_Size2
             MainPic.Location = TitlePic.GetPos(Zoom.Value)
         ElseIf Modus.Text = "SolidMask Auswählen" Then
             Skalierer.Location = SolidMaskAusschnitt.GetSize(Zoom.Value)
-            Dim P_Pixel_Size2 As Size = SolidMaskAusschnitt.GetValue2
+            Dim P_Pixel_Size2 As Size = SolidMaskAusschnitt.GetSizeValue
             P_Pixel_Size2.Width *= Zoom.Value
             P_Pixel_Size2.Height *= Zoom.Value
             PicContainer.Size = P_Pixel_Size2
@@ -386,7 +386,7 @@ Public Class Main
             P_Pixel_Size.Width = Skalierer.GetValue.X * Zoom.Value
             PicContainer.Size = P_Pixel_Size
             'Second Pic Size
-            Dim P_Pixel_Size2 As Size = SolidMaskAusschnitt.GetValue2
+            Dim P_Pixel_Size2 As Size = SolidMaskAusschnitt.GetSizeValue
             P_Pixel_Size2.Width *= Zoom.Value
             P_Pixel_Size2.Height *= Zoom.Value
             SecondPicContainer.Size = P_Pixel_Size2
@@ -400,21 +400,21 @@ Public Class Main
             SecondPic.BackgroundImage = MainPic.BackgroundImage
         ElseIf Modus.Text = "Entrance" Then
             Skalierer.Location = Entrance.GetSize(Zoom.Value)
-            Dim P_Pixel_Size2 As Size = Entrance.GetValue2
+            Dim P_Pixel_Size2 As Size = Entrance.GetSizeValue
             P_Pixel_Size2.Width *= Zoom.Value
             P_Pixel_Size2.Height *= Zoom.Value
             PicContainer.Size = P_Pixel_Size2
             MainPic.Location = Entrance.GetPos(Zoom.Value)
         ElseIf Modus.Text = "Collection" Then
             Skalierer.Location = Collection.GetSize(Zoom.Value)
-            Dim P_Pixel_Size2 As Size = Collection.GetValue2
+            Dim P_Pixel_Size2 As Size = Collection.GetSizeValue
             P_Pixel_Size2.Width *= Zoom.Value
             P_Pixel_Size2.Height *= Zoom.Value
             PicContainer.Size = P_Pixel_Size2
             MainPic.Location = Collection.GetPos(Zoom.Value)
         ElseIf Modus.Text = "TopFace Auswählen" Then
             Skalierer.Location = TopFaceAusschnitt.GetSize(Zoom.Value)
-            Dim P_Pixel_Size2 As Size = TopFaceAusschnitt.GetValue2
+            Dim P_Pixel_Size2 As Size = TopFaceAusschnitt.GetSizeValue
             P_Pixel_Size2.Width *= Zoom.Value
             P_Pixel_Size2.Height *= Zoom.Value
             PicContainer.Size = P_Pixel_Size2
@@ -425,7 +425,7 @@ Public Class Main
             P_Pixel_Size.Width = Skalierer.GetValue.X * Zoom.Value
             PicContainer.Size = P_Pixel_Size
             'Second Pic Size
-            Dim P_Pixel_Size2 As Size = TopFaceAusschnitt.GetValue2
+            Dim P_Pixel_Size2 As Size = TopFaceAusschnitt.GetSizeValue
             P_Pixel_Size2.Width *= Zoom.Value
             P_Pixel_Size2.Height *= Zoom.Value
             SecondPicContainer.Size = P_Pixel_Size2
@@ -577,20 +577,20 @@ Public Class Main
     Sub UpdateAusgabe()
         Dim StrText As String = ""
         If Modus.Text = "Picture" Then
-            ' GetValue1 holds the picture position set by Move_Pic, which is zero or negative when
+            ' GetValue holds the picture position set by Move_Pic, which is zero or negative when
             ' the picture is pushed up or left. Negating it gives the top-left corner inside the
             ' image. Example: position -16,-8 gives Picture=16,8,...
-            StrText = StrText & "Picture=" & TitlePic.GetValue1.X * -1 & "," & TitlePic.GetValue1.Y * -1 & "," & TitlePic.GetValue2.Width & "," & TitlePic.GetValue2.Height & vbCrLf
+            StrText = StrText & "Picture=" & TitlePic.GetValue.X * -1 & "," & TitlePic.GetValue.Y * -1 & "," & TitlePic.GetSizeValue.Width & "," & TitlePic.GetSizeValue.Height & vbCrLf
         ElseIf Modus.Text = "SolidMask Auswählen" Or Modus.Text = "SolidMask" Then
-            StrText = StrText & "SolidMask=" & SolidMaskAusschnitt.GetValue1.X * -1 & "," & SolidMaskAusschnitt.GetValue1.Y * -1 & "," & SolidMaskAusschnitt.GetValue2.Width & "," & SolidMaskAusschnitt.GetValue2.Height & "," & SolidMask.X & "," & SolidMask.Y & vbCrLf
+            StrText = StrText & "SolidMask=" & SolidMaskAusschnitt.GetValue.X * -1 & "," & SolidMaskAusschnitt.GetValue.Y * -1 & "," & SolidMaskAusschnitt.GetSizeValue.Width & "," & SolidMaskAusschnitt.GetSizeValue.Height & "," & SolidMask.X & "," & SolidMask.Y & vbCrLf
         ElseIf Modus.Text = "Entrance" Then
             ' Entrance and Collection are written relative to the offset point. Example: region
             ' position -4,-2 with offset 10,10 gives Entrance=-6,-8,...
-            StrText = StrText & "Entrance=" & (Offset1.GetValue.X + Entrance.GetValue1.X) * -1 & "," & (Entrance.GetValue1.Y + Offset1.GetValue.Y) * -1 & "," & Entrance.GetValue2.Width & "," & Entrance.GetValue2.Height & vbCrLf
+            StrText = StrText & "Entrance=" & (Offset1.GetValue.X + Entrance.GetValue.X) * -1 & "," & (Entrance.GetValue.Y + Offset1.GetValue.Y) * -1 & "," & Entrance.GetSizeValue.Width & "," & Entrance.GetSizeValue.Height & vbCrLf
         ElseIf Modus.Text = "Collection" Then
-            StrText = StrText & "Collection=" & (Collection.GetValue1.X + Offset1.GetValue.X) * -1 & "," & (Collection.GetValue1.Y + Offset1.GetValue.Y) * -1 & "," & Collection.GetValue2.Width & "," & Collection.GetValue2.Height & vbCrLf
+            StrText = StrText & "Collection=" & (Collection.GetValue.X + Offset1.GetValue.X) * -1 & "," & (Collection.GetValue.Y + Offset1.GetValue.Y) * -1 & "," & Collection.GetSizeValue.Width & "," & Collection.GetSizeValue.Height & vbCrLf
         ElseIf Modus.Text = "TopFace Auswählen" Or Modus.Text = "TopFace" Then
-            StrText = StrText & "TopFace=" & TopFaceAusschnitt.GetValue1.X * -1 & "," & TopFaceAusschnitt.GetValue1.Y * -1 & "," & TopFaceAusschnitt.GetValue2.Width & "," & TopFaceAusschnitt.GetValue2.Height & "," & TopFace.X & "," & TopFace.Y & vbCrLf
+            StrText = StrText & "TopFace=" & TopFaceAusschnitt.GetValue.X * -1 & "," & TopFaceAusschnitt.GetValue.Y * -1 & "," & TopFaceAusschnitt.GetSizeValue.Width & "," & TopFaceAusschnitt.GetSizeValue.Height & "," & TopFace.X & "," & TopFace.Y & vbCrLf
         ElseIf Modus.Text = "Vertex/Offset" Then
             StrText = StrText & "Height=" & Skalierer.GetValue().Y & vbCrLf
             StrText = StrText & "Width=" & Skalierer.GetValue().X & vbCrLf
@@ -819,38 +819,38 @@ Public Class Main
         StrText = StrText & Offset1.GetValue.Y & vbCrLf
         'TitelPic
         StrText = StrText & Showen(0).ToString & vbCrLf
-        StrText = StrText & TitlePic.GetValue1.X & vbCrLf
-        StrText = StrText & TitlePic.GetValue1.Y & vbCrLf
-        StrText = StrText & TitlePic.GetValue2.Width & vbCrLf
-        StrText = StrText & TitlePic.GetValue2.Height & vbCrLf
+        StrText = StrText & TitlePic.GetValue.X & vbCrLf
+        StrText = StrText & TitlePic.GetValue.Y & vbCrLf
+        StrText = StrText & TitlePic.GetSizeValue.Width & vbCrLf
+        StrText = StrText & TitlePic.GetSizeValue.Height & vbCrLf
         'SolidMask
         StrText = StrText & Showen(1).ToString & vbCrLf
-        StrText = StrText & SolidMaskAusschnitt.GetValue1.X & vbCrLf
-        StrText = StrText & SolidMaskAusschnitt.GetValue1.Y & vbCrLf
-        StrText = StrText & SolidMaskAusschnitt.GetValue2.Width & vbCrLf
-        StrText = StrText & SolidMaskAusschnitt.GetValue2.Height & vbCrLf
+        StrText = StrText & SolidMaskAusschnitt.GetValue.X & vbCrLf
+        StrText = StrText & SolidMaskAusschnitt.GetValue.Y & vbCrLf
+        StrText = StrText & SolidMaskAusschnitt.GetSizeValue.Width & vbCrLf
+        StrText = StrText & SolidMaskAusschnitt.GetSizeValue.Height & vbCrLf
         StrText = StrText & SolidMask.X & vbCrLf
         StrText = StrText & SolidMask.Y & vbCrLf
         'TopFace
         StrText = StrText & Showen(2).ToString & vbCrLf
-        StrText = StrText & TopFaceAusschnitt.GetValue1.X & vbCrLf
-        StrText = StrText & TopFaceAusschnitt.GetValue1.Y & vbCrLf
-        StrText = StrText & TopFaceAusschnitt.GetValue2.Width & vbCrLf
-        StrText = StrText & TopFaceAusschnitt.GetValue2.Height & vbCrLf
+        StrText = StrText & TopFaceAusschnitt.GetValue.X & vbCrLf
+        StrText = StrText & TopFaceAusschnitt.GetValue.Y & vbCrLf
+        StrText = StrText & TopFaceAusschnitt.GetSizeValue.Width & vbCrLf
+        StrText = StrText & TopFaceAusschnitt.GetSizeValue.Height & vbCrLf
         StrText = StrText & TopFace.X & vbCrLf
         StrText = StrText & TopFace.Y & vbCrLf
         'Entrance
         StrText = StrText & Showen(3).ToString & vbCrLf
-        StrText = StrText & Entrance.GetValue1.X & vbCrLf
-        StrText = StrText & Entrance.GetValue1.Y & vbCrLf
-        StrText = StrText & Entrance.GetValue2.Width & vbCrLf
-        StrText = StrText & Entrance.GetValue2.Height & vbCrLf
+        StrText = StrText & Entrance.GetValue.X & vbCrLf
+        StrText = StrText & Entrance.GetValue.Y & vbCrLf
+        StrText = StrText & Entrance.GetSizeValue.Width & vbCrLf
+        StrText = StrText & Entrance.GetSizeValue.Height & vbCrLf
         'Collection
         StrText = StrText & Showen(4).ToString & vbCrLf
-        StrText = StrText & Collection.GetValue1.X & vbCrLf
-        StrText = StrText & Collection.GetValue1.Y & vbCrLf
-        StrText = StrText & Collection.GetValue2.Width & vbCrLf
-        StrText = StrText & Collection.GetValue2.Height & vbCrLf
+        StrText = StrText & Collection.GetValue.X & vbCrLf
+        StrText = StrText & Collection.GetValue.Y & vbCrLf
+        StrText = StrText & Collection.GetSizeValue.Width & vbCrLf
+        StrText = StrText & Collection.GetSizeValue.Height & vbCrLf
         'Vertex
         Dim I As Integer
 
@@ -1016,19 +1016,19 @@ Public Class Main
         StrText = StrText & "Width=" & Skalierer.GetValue.X & vbCrLf
         StrText = StrText & "Offset=" & Offset1.GetValue.X * -1 & "," & Offset1.GetValue.Y * -1 & vbCrLf
         If Showen(0) = True Then
-            StrText = StrText & "Picture=" & TitlePic.GetValue1.X * -1 & "," & TitlePic.GetValue1.Y * -1 & "," & TitlePic.GetValue2.Width & "," & TitlePic.GetValue2.Height & vbCrLf
+            StrText = StrText & "Picture=" & TitlePic.GetValue.X * -1 & "," & TitlePic.GetValue.Y * -1 & "," & TitlePic.GetSizeValue.Width & "," & TitlePic.GetSizeValue.Height & vbCrLf
         End If
         If Showen(1) = True Then
-            StrText = StrText & "SolidMask=" & SolidMaskAusschnitt.GetValue1.X * -1 & "," & SolidMaskAusschnitt.GetValue1.Y * -1 & "," & SolidMaskAusschnitt.GetValue2.Width & "," & SolidMaskAusschnitt.GetValue2.Height & "," & SolidMask.X & "," & SolidMask.Y & vbCrLf
+            StrText = StrText & "SolidMask=" & SolidMaskAusschnitt.GetValue.X * -1 & "," & SolidMaskAusschnitt.GetValue.Y * -1 & "," & SolidMaskAusschnitt.GetSizeValue.Width & "," & SolidMaskAusschnitt.GetSizeValue.Height & "," & SolidMask.X & "," & SolidMask.Y & vbCrLf
         End If
         If Showen(3) = True Then
-            StrText = StrText & "Entrance=" & (Entrance.GetValue1.X + Offset1.GetValue.X) * -1 & "," & (Entrance.GetValue1.Y + Offset1.GetValue.Y) * -1 & "," & Entrance.GetValue2.Width & "," & Entrance.GetValue2.Height & vbCrLf
+            StrText = StrText & "Entrance=" & (Entrance.GetValue.X + Offset1.GetValue.X) * -1 & "," & (Entrance.GetValue.Y + Offset1.GetValue.Y) * -1 & "," & Entrance.GetSizeValue.Width & "," & Entrance.GetSizeValue.Height & vbCrLf
         End If
         If Showen(4) = True Then
-            StrText = StrText & "Collection=" & (Collection.GetValue1.X + Offset1.GetValue.X) * -1 & "," & (Collection.GetValue1.Y + Offset1.GetValue.Y) * -1 & "," & Collection.GetValue2.Width & "," & Collection.GetValue2.Height & vbCrLf
+            StrText = StrText & "Collection=" & (Collection.GetValue.X + Offset1.GetValue.X) * -1 & "," & (Collection.GetValue.Y + Offset1.GetValue.Y) * -1 & "," & Collection.GetSizeValue.Width & "," & Collection.GetSizeValue.Height & vbCrLf
         End If
         If Showen(2) = True Then
-            StrText = StrText & "TopFace=" & TopFaceAusschnitt.GetValue1.X * -1 & "," & TopFaceAusschnitt.GetValue1.Y * -1 & "," & TopFaceAusschnitt.GetValue2.Width & "," & TopFaceAusschnitt.GetValue2.Height & "," & TopFace.X & "," & TopFace.Y & vbCrLf
+            StrText = StrText & "TopFace=" & TopFaceAusschnitt.GetValue.X * -1 & "," & TopFaceAusschnitt.GetValue.Y * -1 & "," & TopFaceAusschnitt.GetSizeValue.Width & "," & TopFaceAusschnitt.GetSizeValue.Height & "," & TopFace.X & "," & TopFace.Y & vbCrLf
         End If
         ' The vertex count comes from the list, which must match the number of live slots walked
         ' below.

@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>One test for each job of the program, through Main as the program opens it.</summary>
+''' <summary>One test for each menu, button and mouse action of the program, through Main as the program opens it.</summary>
 Public Class MainTests
     Private ReadOnly M As Main = NewMain()
 

@@ -1,4 +1,4 @@
-''' <summary>The rules the jobs rest on: CNAT text, the Eigenschaften mask, the output entries.</summary>
+''' <summary>The rules the editing rests on: CNAT text, the Eigenschaften mask, the output entries.</summary>
 Public Class RuleTests
     Private ReadOnly M As Main = NewMain()
 
